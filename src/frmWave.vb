@@ -393,7 +393,7 @@ L1:
         Dim l_lastSlash As Short
         ' The dialog starts in the folder of the last audio file, when that name has a path.
         If m_AudioFileName <> "" Then
-            l_lastSlash = InStrRev(m_AudioFileName, "\")
+            l_lastSlash = InStrRev(m_AudioFileName, Path.DirectorySeparatorChar)
             If l_lastSlash > 0 Then
                 frmOpenDlg.dlgOpenFileOpen.InitialDirectory = Strings.Left(m_AudioFileName, l_lastSlash)
             End If
@@ -431,7 +431,7 @@ L1:
         frmOpenDlg.dlgOpenFileSave.InitialDirectory = ""
         Dim l_LastSlash As Short
         If m_TranscriberFileName <> "" Then
-            l_LastSlash = InStrRev(m_TranscriberFileName, "\")
+            l_LastSlash = InStrRev(m_TranscriberFileName, Path.DirectorySeparatorChar)
             If l_LastSlash > 0 Then
                 frmOpenDlg.dlgOpenFileOpen.InitialDirectory = Strings.Left(m_TranscriberFileName, l_LastSlash)
                 frmOpenDlg.dlgOpenFileSave.InitialDirectory = Strings.Left(m_TranscriberFileName, l_LastSlash)
@@ -547,8 +547,8 @@ ErrHand:
 
         rtfTranscribe.Focus()
         ' A mark is the file name without its folder, a space and the time, for example "<a.wav
-        ' 2:05>". If the stored name has no backslash, only the time is written.
-        xpos = InStrRev(m_AudioFileName, "\")
+        ' 2:05>". If the stored name has no folder separator, only the time is written.
+        xpos = InStrRev(m_AudioFileName, Path.DirectorySeparatorChar)
         If xpos > 0 Then
             l_TimeStamp = Strings.Right(m_AudioFileName, Len(m_AudioFileName) - xpos)
             If playingStatus() Then
@@ -693,7 +693,7 @@ ErrHand:
             ' The device reports position 0 while an earlier From mark exists. Playback then
             ' restarts a run-in before the stored start instead of at 0.
             If m_AudioFileCurrPosMS = 0 Then
-
+                m_ManualPositionOverride = False
                 'take replay backstep
                 If m_AudioFileFromPos > g_PlayRunIn Then
                     m_AudioFileFromPos = m_AudioFileFromPos - g_PlayRunIn
@@ -1106,13 +1106,14 @@ ErrHand:
 
         l_xpos = rtfTranscribe.SelectionStart
         ' The closing ">" is searched from the caret to the end of the text, and the opening "<"
-        ' backwards from the caret to the start.
+        ' backwards from the character at the caret to the start, since a double-click on the mark
+        ' may put the caret on its "<".
         l_MyWavEnd = rtfTranscribe.Find(">", l_xpos, rtfTranscribe.TextLength, RichTextBoxFinds.None Or RichTextBoxFinds.None)
         If l_MyWavEnd < 0 Then
             Exit Sub
         End If
         rtfTranscribe.SelectionStart = l_MyWavEnd
-        l_MyWavStart = rtfTranscribe.Find("<", 0, l_xpos, RichTextBoxFinds.None Or RichTextBoxFinds.Reverse)
+        l_MyWavStart = rtfTranscribe.Find("<", 0, l_xpos + 1, RichTextBoxFinds.None Or RichTextBoxFinds.Reverse)
         If l_MyWavStart < 0 Then
             Exit Sub
         End If
