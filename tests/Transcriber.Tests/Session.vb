@@ -1,8 +1,6 @@
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' One user's session of the program for a test: a UI thread of its own, so the program's default
 ''' forms are new, with the program's settings cleared first. Modal boxes the program shows are
@@ -38,7 +36,9 @@ Friend NotInheritable Class Session
             End Sub)
         l_Thread.SetApartmentState(Threading.ApartmentState.STA)
         l_Thread.Start()
-        l_Thread.Join()
+        If Not l_Thread.Join(TimeSpan.FromMinutes(1)) Then
+            Throw New TimeoutException("The session did not end; a box may be left unanswered.")
+        End If
         If l_Error IsNot Nothing Then
             l_Error.Throw()
         End If
@@ -198,21 +198,23 @@ Friend NotInheritable Class Session
     End Sub
 
     Private Sub m_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_Timer.Tick
-        For Each l_Box As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not l_Box.Visible Then
-                m_Answering.Remove(l_Box)
-            ElseIf l_Box.Modal And Not m_Answering.Contains(l_Box) Then
+        Dim l_Open As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        ' A file dialog's box is shown again for its next question.
+        m_Answering.RemoveAll(Function(l_Box) Not l_Box.Visible Or Not l_Open.Contains(l_Box))
+        For Each l_Box As Form In l_Open
+            If l_Box.Visible And l_Box.Modal And Not m_Answering.Contains(l_Box) Then
                 m_Answering.Add(l_Box)
                 ' Mono's message box draws its text itself and keeps it in this field.
                 Dim l_Message As FieldInfo = l_Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Shown.Add(If(l_Message Is Nothing, l_Box.Text, CStr(l_Message.GetValue(l_Box))))
-                If m_Replies.Count > 0 Then
+                Try
                     m_Replies.Dequeue()(l_Box)
-                Else
-                    ' Not expected: recorded, and closed the way that changes least.
+                Catch l_Failure As Exception
+                    ' Not expected, or not answerable: recorded, and closed the way that
+                    ' changes least.
                     Shown(Shown.Count - 1) = "Unexpected: " & Shown(Shown.Count - 1)
                     Click(l_Box, "No", "Cancel", "OK")
-                End If
+                End Try
             End If
         Next
     End Sub
