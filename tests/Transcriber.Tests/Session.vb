@@ -55,24 +55,18 @@ Friend NotInheritable Class Session
     End Sub
 
     ''' <summary>
-    ''' The main window, as Sub Main runs it.
+    ''' The program's default forms; frmWave is the main window that Sub Main runs.
     ''' </summary>
-    Public ReadOnly Property Main As frmWave
+    Public ReadOnly Property Forms As Global.Transcriber.My.MyProject.MyForms
         Get
-            Return Global.Transcriber.My.MyProject.Forms.frmWave
-        End Get
-    End Property
-
-    Public ReadOnly Property Options As frmOptions
-        Get
-            Return Global.Transcriber.My.MyProject.Forms.frmOptions
+            Return Global.Transcriber.My.MyProject.Forms
         End Get
     End Property
 
     Public Function Start() As frmWave
-        Main.Show()
+        Forms.frmWave.Show()
         Pump(200)
-        Return Main
+        Return Forms.frmWave
     End Function
 
     Public Sub Setting(ByVal a_Key As String, ByVal a_Value As String)
