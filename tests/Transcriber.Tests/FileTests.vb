@@ -10,11 +10,11 @@ Public Class FileTests
                 Dim l_Main As frmWave = s.Start()
                 s.Type(l_Main.rtfTranscribe, "more")
                 s.Answer("No")
-                l_Main.AI_NEW_TRANSCRIBER.PerformClick()
+                s.Ui(Sub() l_Main.AI_NEW_TRANSCRIBER.PerformClick())
 
                 Assert.Equal({"Do you want to save this transcriber text?"}, s.Shown)
-                Assert.Equal("", l_Main.rtfTranscribe.Text)
-                Assert.Equal("", l_Main.lblTranscript.Text)
+                Assert.Equal("", s.Ui(Function() l_Main.rtfTranscribe.Text))
+                Assert.Equal("", s.Ui(Function() l_Main.lblTranscript.Text))
                 Assert.Equal("Old words", Session.TextOf(Path.Combine(s.Folder, "old.rtf")))
                 ' Discarded text is not offered for recovery.
                 Assert.Equal("", Session.TextOf(s.Setting("TempRTFFile")))
@@ -28,10 +28,10 @@ Public Class FileTests
                 Dim l_Rtf As String = s.Transcript("interview.rtf", "Question one")
                 Dim l_Main As frmWave = s.Start()
                 s.ChooseFile(l_Rtf)
-                l_Main.AI_OPENTRANSCRIBER.PerformClick()
+                s.Ui(Sub() l_Main.AI_OPENTRANSCRIBER.PerformClick())
 
-                Assert.Equal("Question one" & vbLf, l_Main.rtfTranscribe.Text)
-                Assert.Equal(l_Rtf, l_Main.lblTranscript.Text)
+                Assert.Equal("Question one" & vbLf, s.Ui(Function() l_Main.rtfTranscribe.Text))
+                Assert.Equal(l_Rtf, s.Ui(Function() l_Main.lblTranscript.Text))
                 Assert.Equal(l_Rtf, s.Setting("LastTranscriberFile"))
                 Assert.Equal({"Open"}, s.Shown)
             End Sub)
@@ -49,7 +49,7 @@ Public Class FileTests
                 Assert.Equal("Notes" & vbLf & "typed", Session.TextOf(l_Rtf))
 
                 s.Type(l_Main.rtfTranscribe, " more")
-                l_Main.AI_SAVETRANSCRIBER.PerformClick()
+                s.Ui(Sub() l_Main.AI_SAVETRANSCRIBER.PerformClick())
                 Assert.Equal("Notes" & vbLf & "typed more", Session.TextOf(l_Rtf))
                 Assert.Empty(s.Shown)
             End Sub)
@@ -66,7 +66,7 @@ Public Class FileTests
                 s.Press(l_Main.rtfTranscribe, "ctrl+s")
 
                 Assert.Equal("words", Session.TextOf(l_Rtf))
-                Assert.Equal(l_Rtf, l_Main.lblTranscript.Text)
+                Assert.Equal(l_Rtf, s.Ui(Function() l_Main.lblTranscript.Text))
             End Sub)
     End Sub
 
@@ -79,7 +79,7 @@ Public Class FileTests
                 s.ChooseFile(Path.Combine(s.Folder, "draft.txt"))
                 s.Answer("OK")
                 s.ChooseFile(Path.Combine(s.Folder, "draft.rtf"))
-                l_Main.AI_SAVE_AS_TRANSCRIBER.PerformClick()
+                s.Ui(Sub() l_Main.AI_SAVE_AS_TRANSCRIBER.PerformClick())
 
                 Assert.Equal({"Save As", "File must have RTF extension", "Save As"}, s.Shown)
                 Assert.False(File.Exists(Path.Combine(s.Folder, "draft.txt")))
@@ -99,8 +99,8 @@ Public Class FileTests
                 l_Main.g_SpeakerName2 = "Ben"
                 s.Type(l_Main.rtfTranscribe, "said")
                 s.Answer("Yes")
-                l_Main.AI_EXIT.PerformClick()
-                s.Pump(100)
+                s.Ui(Sub() l_Main.AI_EXIT.PerformClick())
+                s.Wait(200)
 
                 Assert.Equal({"Do you want to save this transcriber text?"}, s.Shown)
                 Assert.True(l_Main.IsDisposed)
@@ -124,7 +124,7 @@ Public Class FileTests
                 s.Answer("Yes")
                 Dim l_Main As frmWave = s.Start()
                 Assert.Equal({"Do you want to use recovered version of " & l_Rtf}, s.Shown)
-                Assert.Equal("Saved and lost" & vbLf, l_Main.rtfTranscribe.Text)
+                Assert.Equal("Saved and lost" & vbLf, s.Ui(Function() l_Main.rtfTranscribe.Text))
 
                 s.Type(l_Main.rtfTranscribe, "xy")
                 ' Each key press rewrites the copy, before its own character goes in.
@@ -142,7 +142,7 @@ Public Class FileTests
                 s.Setting("TempRTFFile", l_Temp)
                 s.Answer("No")
                 Dim l_Main As frmWave = s.Start()
-                Assert.Equal("Saved" & vbLf, l_Main.rtfTranscribe.Text)
+                Assert.Equal("Saved" & vbLf, s.Ui(Function() l_Main.rtfTranscribe.Text))
                 Assert.Equal("Saved", Session.TextOf(l_Temp))
             End Sub)
         Session.Run(
@@ -151,8 +151,8 @@ Public Class FileTests
                 s.Answer("OK")
                 Dim l_Main As frmWave = s.Start()
                 Assert.Equal({"Recovering RTF text from temporary file"}, s.Shown)
-                Assert.Equal("Lost" & vbLf, l_Main.rtfTranscribe.Text)
-                Assert.Equal("", l_Main.lblTranscript.Text)
+                Assert.Equal("Lost" & vbLf, s.Ui(Function() l_Main.rtfTranscribe.Text))
+                Assert.Equal("", s.Ui(Function() l_Main.lblTranscript.Text))
             End Sub)
     End Sub
 End Class

@@ -5,8 +5,9 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 ''' </summary>
 Public Class OptionsTests
     Private Shared Function OpenOptions(ByVal s As Session) As frmOptions
-        s.Start().AI_CONFIG.PerformClick()
-        s.Pump(100)
+        Dim l_Main As frmWave = s.Start()
+        s.Ui(Sub() l_Main.AI_CONFIG.PerformClick())
+        s.Wait(100)
         Return s.Forms.frmOptions
     End Function
 
@@ -15,24 +16,29 @@ Public Class OptionsTests
         Session.Run(
             Sub(s)
                 Dim l_Options As frmOptions = OpenOptions(s)
-                l_Options.optPlayRunIn(2).PerformClick()
-                l_Options.optReplayRunIn(5).PerformClick()
-                l_Options.chkShowReplayLoop.Checked = True
-                l_Options.chkMarkOnCR.Checked = True
-                l_Options.chkDisableINS.Checked = True
-                l_Options.txtSpeaker(0).Text = "Anna"
-                l_Options.txtSpeaker(4).Text = "Eve"
-                l_Options.ComboSeparator.SelectedIndex = 1
-                l_Options.chkBlankLineSpeaker.Checked = True
-                l_Options.chkTabSeparator.Checked = True
-                l_Options.cmdOK.PerformClick()
-
                 Dim l_Main As frmWave = s.Forms.frmWave
+                s.Ui(
+                    Sub()
+                        l_Options.optPlayRunIn(2).PerformClick()
+                        l_Options.optReplayRunIn(5).PerformClick()
+                        l_Options.chkShowReplayLoop.Checked = True
+                        l_Options.tbsOptions.SelectedIndex = 1
+                        l_Options.chkMarkOnCR.Checked = True
+                        l_Options.chkDisableINS.Checked = True
+                        l_Options.tbsOptions.SelectedIndex = 2
+                        l_Options.txtSpeaker(0).Text = "Anna"
+                        l_Options.txtSpeaker(4).Text = "Eve"
+                        l_Options.ComboSeparator.SelectedIndex = 1
+                        l_Options.chkBlankLineSpeaker.Checked = True
+                        l_Options.chkTabSeparator.Checked = True
+                        l_Options.cmdOK.PerformClick()
+                    End Sub)
+
                 Assert.True(l_Options.IsDisposed)
                 Assert.Equal(2000, l_Main.g_PlayRunIn)
                 Assert.Equal(5000, l_Main.g_ReplayRunIn)
                 Assert.True(l_Main.g_ShowWavProgress)
-                Assert.True(l_Main.txtTimeFrom.Visible)
+                Assert.True(s.Ui(Function() l_Main.txtTimeFrom.Visible))
                 Assert.True(l_Main.g_MarkOnCR)
                 Assert.True(l_Main.g_DisableINSKey)
                 Assert.Equal("Anna", l_Main.g_SpeakerName1)
@@ -48,21 +54,25 @@ Public Class OptionsTests
         Session.Run(
             Sub(s)
                 Dim l_Options As frmOptions = OpenOptions(s)
-                l_Options.tbsOptions.SelectedIndex = 1
+                Dim l_Main As frmWave = s.Forms.frmWave
                 s.ChooseFont("Bold", "14")
                 s.Answer("OK")
-                l_Options.cmdFonts.PerformClick()
+                s.Ui(
+                    Sub()
+                        l_Options.tbsOptions.SelectedIndex = 1
+                        l_Options.cmdFonts.PerformClick()
+                    End Sub)
                 Assert.Equal("Selection of Bold is not supported for these RTF files", s.Shown.Last())
-                Assert.EndsWith("Size 14", l_Options.txtRTFFont.Text)
+                Assert.EndsWith("Size 14", s.Ui(Function() l_Options.txtRTFFont.Text))
 
-                l_Options.cmdApply.PerformClick()
-                Dim l_Font As Drawing.Font = s.Forms.frmWave.rtfTranscribe.Font
+                s.Ui(Sub() l_Options.cmdApply.PerformClick())
+                Dim l_Font As Drawing.Font = s.Ui(Function() l_Main.rtfTranscribe.Font)
                 Assert.Equal(14.0F, l_Font.Size)
                 Assert.False(l_Font.Bold)
-                Assert.Equal(14.0F, s.Forms.frmWave.g_RTFFontSize)
-                Assert.True(l_Options.Visible)
+                Assert.Equal(14.0F, l_Main.g_RTFFontSize)
+                Assert.True(s.Ui(Function() l_Options.Visible))
 
-                l_Options.cmdCancel.PerformClick()
+                s.Ui(Sub() l_Options.cmdCancel.PerformClick())
                 Assert.True(l_Options.IsDisposed)
             End Sub)
     End Sub
@@ -72,21 +82,22 @@ Public Class OptionsTests
         Session.Run(
             Sub(s)
                 Dim l_Options As frmOptions = OpenOptions(s)
-                Dim l_Shown As Func(Of Integer) = Function() Enumerable.Range(0, 3).Single(Function(l_Page) l_Options.picOptions(l_Page).Enabled)
-                Assert.Equal({"WAV file", "RTF file", "Speakers"}, Enumerable.Range(1, 3).Select(Function(l_Tab) l_Options.tbsOptions.Tabs(l_Tab).Text))
+                Dim l_Shown As Func(Of Integer) = Function() s.Ui(Function() Enumerable.Range(0, 3).Single(Function(l_Page) l_Options.picOptions(l_Page).Enabled))
+                Assert.Equal({"WAV file", "RTF file", "Speakers"}, s.Ui(Function() Enumerable.Range(1, 3).Select(Function(l_Tab) l_Options.tbsOptions.Tabs(l_Tab).Text).ToArray()))
                 Assert.Equal(0, l_Shown())
 
                 s.Press(l_Options.tbsOptions, "ctrl+Tab")
-                Assert.Equal(2, l_Options.tbsOptions.SelectedItem.Index)
+                Assert.Equal(2, s.Ui(Function() l_Options.tbsOptions.SelectedItem.Index))
                 Assert.Equal(1, l_Shown())
-                Assert.Equal(CInt(VB6.TwipsToPixelsX(210)), l_Options.picOptions(1).Left)
+                Assert.Equal(CInt(VB6.TwipsToPixelsX(210)), s.Ui(Function() l_Options.picOptions(1).Left))
 
-                s.Press(l_Options.txtSpeaker(0), "ctrl+Tab", "ctrl+Tab")
-                Assert.Equal(1, l_Options.tbsOptions.SelectedItem.Index)
+                s.Press(l_Options.tbsOptions, "ctrl+Tab")
+                s.Press(l_Options.txtSpeaker(0), "ctrl+Tab")
+                Assert.Equal(1, s.Ui(Function() l_Options.tbsOptions.SelectedItem.Index))
                 Assert.Equal(0, l_Shown())
 
                 ' A click on a tab.
-                l_Options.tbsOptions.SelectedIndex = 2
+                s.Ui(Sub() l_Options.tbsOptions.SelectedIndex = 2)
                 Assert.Equal(2, l_Shown())
             End Sub)
     End Sub
@@ -98,12 +109,16 @@ Public Class OptionsTests
                 s.Setting("g_PlayRunIn", "2600")
                 s.Setting("g_ReplayRunIn", "1000")
                 Dim l_Options As frmOptions = OpenOptions(s)
-                Assert.True(l_Options.optPlayRunIn(3).Checked)
-                Assert.True(l_Options.optReplayRunIn(1).Checked)
-                l_Options.optReplayRunIn(0).PerformClick()
-                l_Options.cmdOK.PerformClick()
-                Assert.Equal(3000, s.Forms.frmWave.g_PlayRunIn)
-                Assert.Equal(0, s.Forms.frmWave.g_ReplayRunIn)
+                Dim l_Main As frmWave = s.Forms.frmWave
+                Assert.True(s.Ui(Function() l_Options.optPlayRunIn(3).Checked))
+                Assert.True(s.Ui(Function() l_Options.optReplayRunIn(1).Checked))
+                s.Ui(
+                    Sub()
+                        l_Options.optReplayRunIn(0).PerformClick()
+                        l_Options.cmdOK.PerformClick()
+                    End Sub)
+                Assert.Equal(3000, l_Main.g_PlayRunIn)
+                Assert.Equal(0, l_Main.g_ReplayRunIn)
             End Sub)
     End Sub
 
@@ -114,21 +129,29 @@ Public Class OptionsTests
                 s.Setting("g_SpeakerSeparator", ";")
                 s.Answer("OK")
                 Dim l_Options As frmOptions = OpenOptions(s)
+                Dim l_Main As frmWave = s.Forms.frmWave
+                Dim l_Sample As Func(Of String) = Function() s.Ui(Function() l_Options.txtSample.Text)
                 Assert.Equal({"Unexpected separator - defaulted to none"}, s.Shown)
-                Assert.Equal("End of last speaker" & vbCrLf & "SpeakerA new person speaking!", l_Options.txtSample.Text)
+                Assert.Equal("End of last speaker" & vbCrLf & "SpeakerA new person speaking!", l_Sample())
 
-                l_Options.ComboSeparator.SelectedIndex = 0
-                Assert.Equal("End of last speaker" & vbCrLf & "Speaker:A new person speaking!", l_Options.txtSample.Text)
-                l_Options.chkBlankLineSpeaker.Checked = True
-                l_Options.chkTabSeparator.Checked = True
-                l_Options.ComboSeparator.SelectedIndex = 2
-                Assert.Equal("End of last speaker" & vbCrLf & vbCrLf & "Speaker " & vbTab & "A new person speaking!", l_Options.txtSample.Text)
-                l_Options.cmdApply.PerformClick()
-                Assert.Equal(" ", s.Forms.frmWave.g_SpeakerSeparator)
+                s.Ui(Sub() l_Options.ComboSeparator.SelectedIndex = 0)
+                Assert.Equal("End of last speaker" & vbCrLf & "Speaker:A new person speaking!", l_Sample())
+                s.Ui(
+                    Sub()
+                        l_Options.chkBlankLineSpeaker.Checked = True
+                        l_Options.chkTabSeparator.Checked = True
+                        l_Options.ComboSeparator.SelectedIndex = 2
+                    End Sub)
+                Assert.Equal("End of last speaker" & vbCrLf & vbCrLf & "Speaker " & vbTab & "A new person speaking!", l_Sample())
+                s.Ui(Sub() l_Options.cmdApply.PerformClick())
+                Assert.Equal(" ", l_Main.g_SpeakerSeparator)
 
-                l_Options.ComboSeparator.SelectedIndex = 3
-                l_Options.cmdApply.PerformClick()
-                Assert.Equal("", s.Forms.frmWave.g_SpeakerSeparator)
+                s.Ui(
+                    Sub()
+                        l_Options.ComboSeparator.SelectedIndex = 3
+                        l_Options.cmdApply.PerformClick()
+                    End Sub)
+                Assert.Equal("", l_Main.g_SpeakerSeparator)
             End Sub)
     End Sub
 End Class

@@ -12,21 +12,24 @@ Public Class StartTests
                 s.Setting("g_RTFFontSize", "14")
                 Dim l_Main As frmWave = s.Start()
 
-                Assert.Equal("Earlier words" & vbLf, l_Main.rtfTranscribe.Text)
-                Assert.Equal(l_Rtf, l_Main.lblTranscript.Text)
+                Assert.Equal("Earlier words" & vbLf, s.Ui(Function() l_Main.rtfTranscribe.Text))
+                Assert.Equal(l_Rtf, s.Ui(Function() l_Main.lblTranscript.Text))
                 Assert.Equal("Anna", l_Main.g_SpeakerName1)
                 Assert.Equal("-", l_Main.g_SpeakerSeparator)
                 Assert.Equal(3000, l_Main.g_PlayRunIn)
                 Assert.True(l_Main.g_MarkOnCR)
-                Assert.Equal(14.0F, l_Main.rtfTranscribe.Font.Size)
+                Assert.Equal(14.0F, s.Ui(Function() l_Main.rtfTranscribe.Font.Size))
                 ' A normal start makes a new temporary copy of the transcript.
                 Assert.Equal("Earlier words", Session.TextOf(s.Setting("TempRTFFile")))
 
-                l_Main.WindowState = FormWindowState.Normal
-                l_Main.Size = New Drawing.Size(800, 600)
-                s.Pump(100)
-                Assert.Equal(750, l_Main.rtfTranscribe.Width)
-                Assert.Equal(550 - l_Main.rtfTranscribe.Top, l_Main.rtfTranscribe.Height)
+                s.Ui(
+                    Sub()
+                        l_Main.WindowState = FormWindowState.Normal
+                        l_Main.Size = New Drawing.Size(800, 600)
+                    End Sub)
+                s.Wait(300)
+                ' A 50-pixel margin right and below.
+                Assert.Equal(New Drawing.Size(50, 50), s.Ui(Function() l_Main.Size - New Drawing.Size(l_Main.rtfTranscribe.Width, l_Main.rtfTranscribe.Bottom)))
                 Assert.Empty(s.Shown)
             End Sub)
     End Sub

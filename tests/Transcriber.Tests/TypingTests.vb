@@ -13,12 +13,12 @@ Public Class TypingTests
                 Dim l_Main As frmWave = s.Start()
                 s.Type(l_Main.rtfTranscribe, "Yes")
                 s.Press(l_Main.rtfTranscribe, "F2")
-                Assert.Equal("Yes" & vbCrLf & vbCrLf & "Anna:" & vbTab, l_Main.rtfTranscribe.Text)
+                Assert.Equal("Yes" & vbCrLf & vbCrLf & "Anna:" & vbTab, s.Ui(Function() l_Main.rtfTranscribe.Text))
 
                 s.Answer("OK")
                 s.Press(l_Main.rtfTranscribe, "F4")
                 Assert.Equal({"Speaker 4 is not configured"}, s.Shown)
-                Assert.Equal("Yes" & vbCrLf & vbCrLf & "Anna:" & vbTab, l_Main.rtfTranscribe.Text)
+                Assert.Equal("Yes" & vbCrLf & vbCrLf & "Anna:" & vbTab, s.Ui(Function() l_Main.rtfTranscribe.Text))
             End Sub)
     End Sub
 
@@ -33,7 +33,7 @@ Public Class TypingTests
                 s.Type(l_Main.rtfTranscribe, "Two")
                 s.Press(l_Main.rtfTranscribe, "Return")
                 ' No audio file is open, so each mark holds no time.
-                Assert.Equal("One <> " & vbLf & vbLf & "Two <> " & vbLf, l_Main.rtfTranscribe.Text)
+                Assert.Equal("One <> " & vbLf & vbLf & "Two <> " & vbLf, s.Ui(Function() l_Main.rtfTranscribe.Text))
             End Sub)
     End Sub
 
@@ -43,15 +43,16 @@ Public Class TypingTests
             Sub(s)
                 s.Setting("g_DisableINSKey", "True")
                 Dim l_Main As frmWave = s.Start()
-                ' Mono's box has no overwrite mode, so the key is sent to the program's handler.
+                ' Mono's box has no overwrite mode to watch, so the key goes to the program's
+                ' handler, and whether it is handled is seen.
                 Dim l_OnKeyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Dim l_Insert As New KeyEventArgs(Keys.Insert)
-                l_OnKeyDown.Invoke(l_Main.rtfTranscribe, {l_Insert})
+                s.Ui(Sub() l_OnKeyDown.Invoke(l_Main.rtfTranscribe, {l_Insert}))
                 Assert.True(l_Insert.Handled)
 
                 l_Main.g_DisableINSKey = False
                 l_Insert = New KeyEventArgs(Keys.Insert)
-                l_OnKeyDown.Invoke(l_Main.rtfTranscribe, {l_Insert})
+                s.Ui(Sub() l_OnKeyDown.Invoke(l_Main.rtfTranscribe, {l_Insert}))
                 Assert.False(l_Insert.Handled)
             End Sub)
     End Sub
