@@ -39,6 +39,9 @@ Friend NotInheritable Class Session
             ' Nothing stored yet.
         End Try
         Directory.CreateDirectory(Folder)
+        ' Mono's file dialog opens on the desktop when the folder it remembers is gone, as test
+        ' folders are, and fails there unless the desktop folder exists.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
     End Sub
 
     ''' <summary>
@@ -264,18 +267,25 @@ Friend NotInheritable Class Session
                 ' Mono's message box draws its text itself and keeps it in this field.
                 Dim l_Message As FieldInfo = l_Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Shown.Add(If(l_Message Is Nothing, l_Box.Text, CStr(l_Message.GetValue(l_Box))))
-                Try
-                    Dim l_Reply As Action(Of Form)
-                    SyncLock m_Replies
+                Dim l_Shown As Integer = Shown.Count - 1
+                Dim l_Reply As Action(Of Form) = Nothing
+                SyncLock m_Replies
+                    If m_Replies.Count > 0 Then
                         l_Reply = m_Replies.Dequeue()
-                    End SyncLock
-                    l_Reply(l_Box)
-                Catch
-                    ' Not expected, or not answerable: recorded, and closed the way that changes
-                    ' least.
-                    Shown(Shown.Count - 1) = "Unexpected: " & Shown(Shown.Count - 1)
-                    l_Box.DialogResult = If(Controls(l_Box).OfType(Of Button)().Any(Function(l_Button) l_Button.Text = "No"), DialogResult.No, DialogResult.Cancel)
-                End Try
+                    End If
+                End SyncLock
+                ' Answered after this tick, so that a box the answer brings up is answered too.
+                l_Box.BeginInvoke(
+                    Sub()
+                        Try
+                            l_Reply(l_Box)
+                        Catch
+                            ' Not expected, or not answerable: recorded, and closed the way that
+                            ' changes least.
+                            Shown(l_Shown) = "Unexpected: " & Shown(l_Shown)
+                            l_Box.DialogResult = If(Controls(l_Box).OfType(Of Button)().Any(Function(l_Button) l_Button.Text = "No"), DialogResult.No, DialogResult.Cancel)
+                        End Try
+                    End Sub)
             End If
         Next
     End Sub
