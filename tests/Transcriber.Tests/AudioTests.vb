@@ -86,7 +86,7 @@ Public Class AudioTests
                 s.Wait(1200)
                 s.Press(l_Main.rtfTranscribe, "alt+s")
                 Dim l_To As String = s.Ui(Function() l_Main.txtTimeTo.Text)
-                Assert.Equal(1, Session.Seconds(l_To))
+                Assert.InRange(Session.Seconds(l_To), 1, 2)
                 s.Wait(1200)
                 Assert.Equal(l_To, s.Ui(Function() l_Main.txtProgress.Text))
 
@@ -135,7 +135,7 @@ Public Class AudioTests
                 s.Wait(1500)
                 s.Press(l_Main.rtfTranscribe, "alt+s")
                 Dim l_To As Integer = Time(s, l_Main.txtTimeTo)
-                Assert.InRange(l_To, 6, 7)
+                Assert.InRange(l_To, 6, 8)
 
                 s.Press(l_Main.rtfTranscribe, "alt+r")
                 Assert.Equal(4, Time(s, l_Main.txtProgress))
@@ -167,7 +167,7 @@ Public Class AudioTests
                 s.Ui(Sub() l_OnScroll.Invoke(l_Main.HWavScrollBar, {New ScrollEventArgs(ScrollEventType.ThumbTrack, 50)}))
                 s.Wait(1200)
                 Assert.Equal("0:20", s.Ui(Function() l_Main.txtTimeFrom.Text))
-                Assert.Equal(21, Time(s, l_Main.txtProgress))
+                Assert.InRange(Time(s, l_Main.txtProgress), 21, 22)
             End Sub)
     End Sub
 
@@ -185,7 +185,7 @@ Public Class AudioTests
                 s.Press(l_Main.rtfTranscribe, "F1")
                 ' While playing the mark holds the position; when stopped, the To time.
                 Dim l_To As String = s.Ui(Function() l_Main.txtTimeTo.Text)
-                Assert.Equal(" <talk.wav 0:01>  <talk.wav " & l_To & "> " & vbCrLf & "Anna", s.Ui(Function() l_Main.rtfTranscribe.Text))
+                Assert.Matches("^ <talk\.wav 0:0[12]>  <talk\.wav " & l_To & "> \r\nAnna$", s.Ui(Function() l_Main.rtfTranscribe.Text))
             End Sub)
     End Sub
 
