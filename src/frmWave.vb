@@ -188,6 +188,7 @@ Partial Class frmWave
         m_rtfTextUpdated = False
         rtfTranscribe.Text = ""
         m_TranscriberFileName = ""
+        SaveSetting("Transcriber", "Setup", "LastTranscriberFile", "")
         Me.lblTranscript.Text = ""
         ' The temp copy is emptied too, so discarded text is not offered for recovery on the next
         ' start.
@@ -253,14 +254,6 @@ ErrHand:
             MsgBox("Failed to open audio file " & l_MyAudioFileName & " with error message " & m_errorMCIString)
             Return False
         End If
-        cmdPlay.Enabled = True
-        cmdStop.Enabled = True
-        cmdReplay.Enabled = True
-        cmdGoTo.Enabled = True
-        cmdMark.Enabled = True
-        cmdMark.Visible = True
-        SysTimer.Enabled = True
-
         ' All positions in this class are milliseconds, so this must come before the length, seek
         ' and play commands.
         m_retVal = mciSendString("set myaudiofile time format milliseconds wait", m_returnMCIStringData, 128, 0)
@@ -281,6 +274,13 @@ ErrHand:
             MsgBox("Audio file " & l_MyAudioFileName & " has 0 length")
             Return False
         End If
+        cmdPlay.Enabled = True
+        cmdStop.Enabled = True
+        cmdReplay.Enabled = True
+        cmdGoTo.Enabled = True
+        cmdMark.Enabled = True
+        cmdMark.Visible = True
+        SysTimer.Enabled = True
         m_AudioFileLengthMS = Val(m_returnMCIStringData)
         Me.Text = DialogCaption & a_AudioFileName
         Me.lblWave.Text = MillisecToMinSecOutput(0)
@@ -322,6 +322,7 @@ ErrHand:
                 MsgBox("Failed to seek device from start with error message " & m_errorMCIString)
             End If
             HWavScrollBar.Value = 0
+            m_AudioFileFromPos = 0
             m_FromMark = 0
             m_ToMark = 0
             txtTimeFrom.Text = MillisecToMinSecOutput(0)
@@ -377,8 +378,7 @@ L1:
         End If
 
         m_AudioFileName = frmOpenDlg.dlgOpenFileOpen.FileName
-        ' Stored in lower case so frmWave_Load's case-sensitive "wav" extension check passes.
-        SaveSetting("Transcriber", "Setup", "LastWavFile", LCase(m_AudioFileName))
+        SaveSetting("Transcriber", "Setup", "LastWavFile", m_AudioFileName)
 
     End Sub
 
@@ -465,7 +465,7 @@ L1:
         ' The recovery copy is made to match the newly loaded text, so a crash does not bring back
         ' the previous transcript.
         rtfTranscribe.SaveFile(m_TempRTFFileName, RichTextBoxStreamType.RichText)
-        SaveSetting("Transcriber", "Setup", "LastTranscriberFile", LCase(m_TranscriberFileName))
+        SaveSetting("Transcriber", "Setup", "LastTranscriberFile", m_TranscriberFileName)
         rtfTranscribe.SelectionStart = Len(rtfTranscribe.Text)
         rtfTranscribe.Focus()
         ' Cleared after loading, so the loaded text does not count as an unsaved change.
@@ -838,7 +838,7 @@ ErrHand:
             If Dir(m_TranscriberFileName) = "" Then
                 m_TranscriberFileName = ""
                 SaveSetting("Transcriber", "Setup", "LastTranscriberFile", "")
-            ElseIf Strings.Right(m_TranscriberFileName, 3) <> "rtf" Then
+            ElseIf LCase(Strings.Right(m_TranscriberFileName, 3)) <> "rtf" Then
                 m_TranscriberFileName = ""
                 SaveSetting("Transcriber", "Setup", "LastTranscriberFile", "")
             End If
@@ -849,7 +849,7 @@ ErrHand:
                 m_LastAudioFilePosition = 0
                 SaveSetting("Transcriber", "Setup", "LastWavFile", "")
                 SaveSetting("Transcriber", "Setup", "LastWavPos", "0")
-            ElseIf Strings.Right(m_AudioFileName, 3) <> "wav" Then
+            ElseIf LCase(Strings.Right(m_AudioFileName, 3)) <> "wav" Then
                 m_AudioFileName = ""
                 m_LastAudioFilePosition = 0
                 SaveSetting("Transcriber", "Setup", "LastWavFile", "")
@@ -893,7 +893,7 @@ ErrHand:
             ' empty, and SaveFile then writes the loaded text into it.
             CreateTempFile()
             rtfTranscribe.SaveFile(m_TempRTFFileName, RichTextBoxStreamType.RichText)
-            SaveSetting("Transcriber", "Setup", "TempRTFFile", LCase(m_TempRTFFileName))
+            SaveSetting("Transcriber", "Setup", "TempRTFFile", m_TempRTFFileName)
         End If
 
         ' The form is shown first because Focus has no effect on a control whose form is not yet
@@ -977,7 +977,7 @@ ErrHand:
             m_TranscriberFileName = frmOpenDlg.dlgOpenFileOpen.FileName
             rtfTranscribe.SaveFile(frmOpenDlg.dlgOpenFileOpen.FileName, RichTextBoxStreamType.RichText)
             lblTranscript.Text = frmOpenDlg.dlgOpenFileOpen.FileName
-            SaveSetting("Transcriber", "Setup", "LastTranscriberFile", LCase(m_TranscriberFileName))
+            SaveSetting("Transcriber", "Setup", "LastTranscriberFile", m_TranscriberFileName)
         End If
         ' Reached after either save path, so the text is no longer treated as changed.
         m_rtfTextUpdated = False
@@ -1022,9 +1022,8 @@ ErrHand:
                 SaveTranscriberFile(False)
             End If
         End If
-        ' Names are stored in lower case to pass the extension checks in frmWave_Load.
-        SaveSetting("Transcriber", "Setup", "LastTranscriberFile", LCase(m_TranscriberFileName))
-        SaveSetting("Transcriber", "Setup", "LastWavFile", LCase(m_AudioFileName))
+        SaveSetting("Transcriber", "Setup", "LastTranscriberFile", m_TranscriberFileName)
+        SaveSetting("Transcriber", "Setup", "LastWavFile", m_AudioFileName)
         ' The From mark is saved as the start position for the next session.
         SaveSetting("Transcriber", "Setup", "LastWavPos", VB6.Format(m_FromMark))
 
@@ -1226,7 +1225,7 @@ ErrHand:
             m_AudioFileName = l_ChosenFileName
         End If
 
-        SaveSetting("Transcriber", "Setup", "LastWavFile", LCase(m_AudioFileName))
+        SaveSetting("Transcriber", "Setup", "LastWavFile", m_AudioFileName)
         ' The new file and From mark are saved at once, so they are restored after a crash.
         SaveSetting("Transcriber", "Setup", "LastWavPos", VB6.Format(m_FromMark))
         Exit Sub
@@ -1238,7 +1237,7 @@ ErrHand:
         'Fully qualified path name created
         m_TempRTFFileName = Path.GetTempFileName()
 
-        SaveSetting("Transcriber", "Setup", "TempRTFFile", LCase(m_TempRTFFileName))
+        SaveSetting("Transcriber", "Setup", "TempRTFFile", m_TempRTFFileName)
     End Sub
 
     Private Sub rtfTranscribe_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles rtfTranscribe.TextChanged

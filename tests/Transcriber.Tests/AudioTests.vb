@@ -19,12 +19,22 @@ Public Class AudioTests
         Session.Run(
             Sub(s)
                 Dim l_Wav As String = s.Wav("talk.wav", 30)
-                Dim l_Main As frmWave = StartWithWav(s, l_Wav)
+                Dim l_Bad As String = Path.Combine(s.Folder, "bad.wav")
+                File.WriteAllText(l_Bad, "not audio")
+                Dim l_Main As frmWave = s.Start()
+                s.ChooseFile(l_Bad)
+                s.Answer("OK")
+                s.Answer("OK")
+                s.Ui(Sub() l_Main.AI_OPENWAV.PerformClick())
+                Dim l_Buttons As Button() = {l_Main.cmdPlay, l_Main.cmdStop, l_Main.cmdGoTo, l_Main.cmdMark, l_Main.cmdReplay}
+                Assert.False(s.Ui(Function() l_Buttons.Any(Function(l_Button) l_Button.Enabled)))
 
-                Assert.Equal({"Open"}, s.Shown)
+                s.ChooseFile(l_Wav)
+                s.Ui(Sub() l_Main.AI_OPENWAV.PerformClick())
+                Assert.Equal({"Open", "Audio file """ & l_Bad & """ has 0 length", "Open WAV file " & l_Bad & " failed", "Open"}, s.Shown)
                 Assert.Equal("0:30", s.Ui(Function() l_Main.lblWaveSec.Text))
                 Assert.Equal(DialogCaption & l_Wav, s.Ui(Function() l_Main.Text))
-                Assert.True(s.Ui(Function() {l_Main.cmdPlay, l_Main.cmdStop, l_Main.cmdGoTo, l_Main.cmdMark, l_Main.cmdReplay}.All(Function(l_Button) l_Button.Enabled)))
+                Assert.True(s.Ui(Function() l_Buttons.All(Function(l_Button) l_Button.Enabled)))
                 Assert.Equal(l_Wav, s.Setting("LastWavFile"))
             End Sub)
     End Sub
@@ -33,7 +43,7 @@ Public Class AudioTests
     Public Sub Start_ReopensLastAudioFileAtItsPosition_OrAtStartWhenPastTheEnd()
         Session.Run(
             Sub(s)
-                Dim l_Wav As String = s.Wav("talk.wav", 30)
+                Dim l_Wav As String = s.Wav("Talk.WAV", 30)
                 s.Setting("LastWavFile", l_Wav)
                 s.Setting("LastWavPos", "12000")
                 Dim l_Main As frmWave = s.Start()
@@ -73,7 +83,15 @@ Public Class AudioTests
                 s.Press(l_Main.rtfTranscribe, "alt+p")
                 Assert.Equal(l_Stopped, Time(s, l_Main.txtTimeFrom))
                 Assert.InRange(Time(s, l_Main.txtProgress), l_Stopped - 2, l_Stopped - 1)
-                Assert.Equal({"Open", "GoTo"}, s.Shown)
+
+                ' A new file plays from its start, even after a Goto in the last one.
+                s.Enter("0:20")
+                s.Press(l_Main.rtfTranscribe, "alt+g")
+                s.ChooseFile(s.Wav("other.wav", 30))
+                s.Ui(Sub() l_Main.AI_OPENWAV.PerformClick())
+                s.Press(l_Main.rtfTranscribe, "alt+p")
+                Assert.InRange(Time(s, l_Main.txtProgress), 0, 1)
+                Assert.Equal({"Open", "GoTo", "GoTo", "Open"}, s.Shown)
             End Sub)
     End Sub
 

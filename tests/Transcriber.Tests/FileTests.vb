@@ -16,8 +16,9 @@ Public Class FileTests
                 Assert.Equal("", s.Ui(Function() l_Main.rtfTranscribe.Text))
                 Assert.Equal("", s.Ui(Function() l_Main.lblTranscript.Text))
                 Assert.Equal("Old words", Session.TextOf(Path.Combine(s.Folder, "old.rtf")))
-                ' Discarded text is not offered for recovery.
+                ' Discarded text is not offered for recovery, and new text not under the old name.
                 Assert.Equal("", Session.TextOf(s.Setting("TempRTFFile")))
+                Assert.Equal("", s.Setting("LastTranscriberFile"))
             End Sub)
     End Sub
 

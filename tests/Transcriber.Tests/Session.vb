@@ -19,9 +19,9 @@ Friend NotInheritable Class Session
     ''' </summary>
     Public ReadOnly Shown As New List(Of String)
     ''' <summary>
-    ''' A new folder for the test's files; its path is in lower case, as the program stores paths.
+    ''' A new folder for the test's files; its name has capitals, which the program must keep.
     ''' </summary>
-    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "transcriber-" & Guid.NewGuid().ToString("n"))
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "Transcriber-" & Guid.NewGuid().ToString("N"))
 
     Public Shared Sub Run(ByVal a_Test As Action(Of Session))
         Dim l_Session As New Session()

@@ -3,7 +3,7 @@ Public Class StartTests
     Public Sub Start_BringsBackSettingsAndLastTranscript()
         Session.Run(
             Sub(s)
-                Dim l_Rtf As String = s.Transcript("last.rtf", "Earlier words")
+                Dim l_Rtf As String = s.Transcript("Last.RTF", "Earlier words")
                 s.Setting("LastTranscriberFile", l_Rtf)
                 s.Setting("Speaker1", "Anna")
                 s.Setting("g_SpeakerSeparator", "-")
