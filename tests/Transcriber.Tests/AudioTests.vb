@@ -5,10 +5,17 @@
 Public Class AudioTests
     Private Shared Function StartWithWav(ByVal s As Session, ByVal a_Wav As String) As frmWave
         Dim l_Main As frmWave = s.Start()
-        s.ChooseFile(a_Wav)
-        s.Ui(Sub() l_Main.AI_OPENWAV.PerformClick())
+        OpenWav(s, l_Main, a_Wav)
         Return l_Main
     End Function
+
+    ''' <summary>
+    ''' File > Open Wav File, choosing a_Wav in the dialog.
+    ''' </summary>
+    Private Shared Sub OpenWav(ByVal s As Session, ByVal a_Main As frmWave, ByVal a_Wav As String)
+        s.ChooseFile(a_Wav)
+        s.Ui(Sub() a_Main.AI_OPENWAV.PerformClick())
+    End Sub
 
     Private Shared Function Time(ByVal s As Session, ByVal a_Box As TextBox) As Integer
         Return Session.Seconds(s.Ui(Function() a_Box.Text))
@@ -29,8 +36,7 @@ Public Class AudioTests
                 Dim l_Buttons As Button() = {l_Main.cmdPlay, l_Main.cmdStop, l_Main.cmdGoTo, l_Main.cmdMark, l_Main.cmdReplay}
                 Assert.False(s.Ui(Function() l_Buttons.Any(Function(l_Button) l_Button.Enabled)))
 
-                s.ChooseFile(l_Wav)
-                s.Ui(Sub() l_Main.AI_OPENWAV.PerformClick())
+                OpenWav(s, l_Main, l_Wav)
                 Assert.Equal({"Open", "Audio file """ & l_Bad & """ has 0 length", "Open WAV file " & l_Bad & " failed", "Open"}, s.Shown)
                 Assert.Equal("0:30", s.Ui(Function() l_Main.lblWaveSec.Text))
                 Assert.Equal(DialogCaption & l_Wav, s.Ui(Function() l_Main.Text))
@@ -87,8 +93,7 @@ Public Class AudioTests
                 ' A new file plays from its start, even after a Goto in the last one.
                 s.Enter("0:20")
                 s.Press(l_Main.rtfTranscribe, "alt+g")
-                s.ChooseFile(s.Wav("other.wav", 30))
-                s.Ui(Sub() l_Main.AI_OPENWAV.PerformClick())
+                OpenWav(s, l_Main, s.Wav("other.wav", 30))
                 s.Press(l_Main.rtfTranscribe, "alt+p")
                 Assert.InRange(Time(s, l_Main.txtProgress), 0, 1)
                 Assert.Equal({"Open", "GoTo", "GoTo", "Open"}, s.Shown)
