@@ -236,7 +236,13 @@ ErrHand:
         Dim l_FileAlreadyOpened As Boolean
 
         'Open the Wav file again if its already opened with a different scroll bar setting
+        ' The file open so far is closed below, so its controls are off until this one is accepted.
         SysTimer.Enabled = False
+        cmdPlay.Enabled = False
+        cmdStop.Enabled = False
+        cmdReplay.Enabled = False
+        cmdGoTo.Enabled = False
+        cmdMark.Enabled = False
 
         ' The path is quoted so a file name with spaces stays one argument in the MCI command
         ' string.
@@ -437,8 +443,8 @@ L1:
                 frmOpenDlg.dlgOpenFileSave.InitialDirectory = Strings.Left(m_TranscriberFileName, l_LastSlash)
             End If
         End If
-        ' From here on, errors are skipped and execution continues with the next line. ErrHand
-        ' only covers the steps before this point.
+        ' Errors in the dialog are skipped and execution continues with the next line. ErrHand
+        ' covers the steps before it and the loading after it.
         On Error Resume Next
         Dim l_DialogResult As DialogResult = frmOpenDlg.dlgOpenFileOpen.ShowDialog()
         If l_DialogResult = DialogResult.Cancel Then
@@ -449,9 +455,16 @@ L1:
         If Err.Number <> 0 Then
             Exit Sub
         End If
+        ' A name that does not exist yet starts an empty text, as Help > Information says. A file
+        ' that can't be loaded leaves the text and its file name as they were.
+        On Error GoTo ErrHand
 
         frmOpenDlg.dlgOpenFileSave.FileName = frmOpenDlg.dlgOpenFileOpen.FileName
-        rtfTranscribe.LoadFile(frmOpenDlg.dlgOpenFileOpen.FileName, RichTextBoxStreamType.RichText)
+        If Dir(frmOpenDlg.dlgOpenFileOpen.FileName) = "" Then
+            rtfTranscribe.Text = ""
+        Else
+            rtfTranscribe.LoadFile(frmOpenDlg.dlgOpenFileOpen.FileName, RichTextBoxStreamType.RichText)
+        End If
         ' An empty load clears the file name, so the next save prompts for a name instead of
         ' writing to the chosen path.
         If rtfTranscribe.TextLength = 0 Then
@@ -849,7 +862,7 @@ ErrHand:
                 m_LastAudioFilePosition = 0
                 SaveSetting("Transcriber", "Setup", "LastWavFile", "")
                 SaveSetting("Transcriber", "Setup", "LastWavPos", "0")
-            ElseIf LCase(Strings.Right(m_AudioFileName, 3)) <> "wav" Then
+            ElseIf Array.IndexOf({"wav", "mp3", "wma", "mid"}, LCase(Strings.Right(m_AudioFileName, 3))) < 0 Then
                 m_AudioFileName = ""
                 m_LastAudioFilePosition = 0
                 SaveSetting("Transcriber", "Setup", "LastWavFile", "")
@@ -955,8 +968,8 @@ ErrHand:
                 frmOpenDlg.dlgOpenFileOpen.DefaultExt = "rtf"
                 frmOpenDlg.dlgOpenFileSave.DefaultExt = "rtf"
                 frmOpenDlg.dlgOpenFileSave.OverwritePrompt = True
-                ' On Error Resume Next stays in force for the rest of this routine, so ErrHand
-                ' only covers the direct save above.
+                ' On Error Resume Next holds while the name is asked for. ErrHand covers both
+                ' saves.
                 On Error Resume Next
 
                 frmOpenDlg.dlgOpenFileSave.ShowDialog()
@@ -974,8 +987,10 @@ ErrHand:
                     Exit Sub
                 End If
             Loop
-            m_TranscriberFileName = frmOpenDlg.dlgOpenFileOpen.FileName
+            ' A failed save leaves the text unsaved and under its old file name.
+            On Error GoTo ErrHand
             rtfTranscribe.SaveFile(frmOpenDlg.dlgOpenFileOpen.FileName, RichTextBoxStreamType.RichText)
+            m_TranscriberFileName = frmOpenDlg.dlgOpenFileOpen.FileName
             lblTranscript.Text = frmOpenDlg.dlgOpenFileOpen.FileName
             SaveSetting("Transcriber", "Setup", "LastTranscriberFile", m_TranscriberFileName)
         End If
@@ -988,7 +1003,6 @@ ErrHand:
         Else
             MsgBox("Debug 12")
             DisplayErrorMessageBox()
-            Resume Next
         End If
 
     End Sub
@@ -1146,10 +1160,10 @@ ErrHand:
             MsgBox("Corruption of mark has occurred - too long")
             Exit Sub
         End If
-        ' The mark is split at its first space: the text after "<" is the file name, and the
-        ' remainder, less ">", is the time. "<a.wav 2:05>" gives "a.wav" and " 2:05"; the leading
-        ' space is trimmed when parsed.
-        l_xpos = InStr(l_MyWavTime, " ")
+        ' The mark is split at its last space, as a file name may hold spaces: the text after "<"
+        ' is the file name, and the remainder, less ">", is the time. "<a.wav 2:05>" gives "a.wav"
+        ' and " 2:05"; the leading space is trimmed when parsed.
+        l_xpos = InStrRev(l_MyWavTime, " ")
         If l_xpos = 0 Then
             MsgBox("Missing space in <> - mark has been corrupted")
             Exit Sub

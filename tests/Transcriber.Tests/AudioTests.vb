@@ -216,27 +216,28 @@ Public Class AudioTests
     Public Sub DoubleClickOnMark_GoesToItsTimeInItsFile()
         Session.Run(
             Sub(s)
-                Dim l_First As String = s.Wav("first.wav", 30)
+                ' A space in a file name stays in its marks.
+                Dim l_First As String = s.Wav("first take.wav", 30)
                 Dim l_Second As String = s.Wav("second.wav", 30)
                 Dim l_Main As frmWave = StartWithWav(s, l_First)
-                s.Ui(Sub() l_Main.rtfTranscribe.Text = "A <first.wav 0:12> B <second.wav 0:07> C <first.wav 0:25> D <broken>")
+                s.Ui(Sub() l_Main.rtfTranscribe.Text = "A <first take.wav 0:12> B <second.wav 0:07> C <first take.wav 0:25> D <broken>")
                 s.DoubleClick(l_Main.rtfTranscribe, 5)
                 Assert.Equal("0:12", s.Ui(Function() l_Main.txtTimeFrom.Text))
 
                 ' Not opened this session: chosen in the dialog.
                 s.ChooseFile(l_Second)
-                s.DoubleClick(l_Main.rtfTranscribe, 34)
+                s.DoubleClick(l_Main.rtfTranscribe, 39)
                 Assert.Equal(DialogCaption & l_Second, s.Ui(Function() l_Main.Text))
                 Assert.Equal("0:07", s.Ui(Function() l_Main.txtTimeFrom.Text))
 
                 ' Opened earlier this session: found again by its name.
-                s.DoubleClick(l_Main.rtfTranscribe, 45)
+                s.DoubleClick(l_Main.rtfTranscribe, 50)
                 Assert.Equal(DialogCaption & l_First, s.Ui(Function() l_Main.Text))
                 Assert.Equal("0:25", s.Ui(Function() l_Main.txtTimeFrom.Text))
                 Assert.Equal(l_First, s.Setting("LastWavFile"))
 
                 s.Answer("OK")
-                s.DoubleClick(l_Main.rtfTranscribe, 65)
+                s.DoubleClick(l_Main.rtfTranscribe, 75)
                 Assert.Equal({"Open", "Open", "Missing space in <> - mark has been corrupted"}, s.Shown)
             End Sub)
     End Sub

@@ -35,6 +35,15 @@ Public Class FileTests
                 Assert.Equal(l_Rtf, s.Ui(Function() l_Main.lblTranscript.Text))
                 Assert.Equal(l_Rtf, s.Setting("LastTranscriberFile"))
                 Assert.Equal({"Open"}, s.Shown)
+
+                ' A new name starts an empty text, with no file until it is saved.
+                Dim l_New As String = Path.Combine(s.Folder, "new.rtf")
+                s.ChooseFile(l_New)
+                s.Ui(Sub() l_Main.AI_OPENTRANSCRIBER.PerformClick())
+                Assert.Equal({"Open", "Open"}, s.Shown)
+                Assert.Equal("", s.Ui(Function() l_Main.rtfTranscribe.Text))
+                Assert.Equal(l_New, s.Ui(Function() l_Main.lblTranscript.Text))
+                Assert.Equal("", s.Setting("LastTranscriberFile"))
             End Sub)
     End Sub
 
@@ -68,6 +77,21 @@ Public Class FileTests
 
                 Assert.Equal("words", Session.TextOf(l_Rtf))
                 Assert.Equal(l_Rtf, s.Ui(Function() l_Main.lblTranscript.Text))
+
+                ' A name that can't be written is reported, and the text keeps its file and
+                ' stays unsaved, so leaving the program offers to save it there.
+                s.Type(l_Main.rtfTranscribe, " more")
+                s.ChooseFile("/sys/first.rtf")
+                s.Answer("OK")
+                s.Answer("OK")
+                s.Ui(Sub() l_Main.AI_SAVE_AS_TRANSCRIBER.PerformClick())
+                Assert.Equal(l_Rtf, s.Ui(Function() l_Main.lblTranscript.Text))
+                s.Answer("Yes")
+                s.Ui(Sub() l_Main.AI_EXIT.PerformClick())
+                s.Wait(200)
+                Assert.Equal({"Save As", "Save As", "Debug 12"}, s.Shown.Take(3))
+                Assert.Equal("Do you want to save this transcriber text?", s.Shown(4))
+                Assert.Equal("words more", Session.TextOf(l_Rtf))
             End Sub)
     End Sub
 

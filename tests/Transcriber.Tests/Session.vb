@@ -264,6 +264,8 @@ Friend NotInheritable Class Session
         For Each l_Box As Form In l_Open
             If l_Box.Visible And l_Box.Modal And Not m_Answering.Contains(l_Box) Then
                 m_Answering.Add(l_Box)
+                ' A file dialog's box can be shown again before the next tick.
+                AddHandler l_Box.VisibleChanged, Sub() m_Answering.Remove(l_Box)
                 ' Mono's message box draws its text itself and keeps it in this field.
                 Dim l_Message As FieldInfo = l_Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Shown.Add(If(l_Message Is Nothing, l_Box.Text, CStr(l_Message.GetValue(l_Box))))
