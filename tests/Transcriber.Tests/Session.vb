@@ -259,12 +259,11 @@ Friend NotInheritable Class Session
     ''' </summary>
     Private Sub AnswerBoxes(ByVal sender As Object, ByVal e As EventArgs)
         Dim l_Open As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-        ' A file dialog's box is shown again for its next question.
-        m_Answering.RemoveAll(Function(l_Box) Not l_Box.Visible Or Not l_Open.Contains(l_Box))
         For Each l_Box As Form In l_Open
             If l_Box.Visible And l_Box.Modal And Not m_Answering.Contains(l_Box) Then
                 m_Answering.Add(l_Box)
-                ' A file dialog's box can be shown again before the next tick.
+                ' A file dialog's box is shown again for its next question, at times within one
+                ' tick, so a box is forgotten as soon as it is hidden.
                 AddHandler l_Box.VisibleChanged, Sub() m_Answering.Remove(l_Box)
                 ' Mono's message box draws its text itself and keeps it in this field.
                 Dim l_Message As FieldInfo = l_Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
