@@ -623,19 +623,17 @@ ErrHand:
         Dim l_MinuteString As String
         Dim l_SecString As String
         Dim l_Millisec As Integer
-        Dim l_MinSecOutput As String
 
         ' Whole seconds only, with the milliseconds truncated: 125,400 ms gives "2:05". Minutes
         ' are not wrapped into hours, so 3,725,000 ms gives "62:05".
         l_Millisec = a_InputMillisec \ 1000
-        l_SecString = CStr(VB6.Format(l_Millisec Mod 60, ""))
+        l_SecString = VB6.Format(l_Millisec Mod 60, "")
         If Len(l_SecString) = 1 Then
             l_SecString = "0" & l_SecString
         End If
         l_Millisec = l_Millisec \ 60
-        l_MinuteString = CStr(VB6.Format(l_Millisec, ""))
-        l_MinSecOutput = l_MinuteString & ":" & l_SecString
-        MillisecToMinSecOutput = l_MinSecOutput
+        l_MinuteString = VB6.Format(l_Millisec, "")
+        MillisecToMinSecOutput = l_MinuteString & ":" & l_SecString
 
     End Function
 
@@ -673,8 +671,7 @@ ErrHand:
             Exit Function
         End If
         ' "12:34" gives 12 * 60,000 + 34 * 1,000 = 754,000 ms. The result must fit in an Integer.
-        Dim l_MyNewTimeMS As Integer = CInt(Val(l_MinuteString)) * 60 * 1000 + CInt(Val(l_SecondString)) * 1000
-        MinSecOutputToMillisec = l_MyNewTimeMS
+        MinSecOutputToMillisec = CInt(Val(l_MinuteString)) * 60 * 1000 + CInt(Val(l_SecondString)) * 1000
         a_ValidString = True
 
 
@@ -795,7 +792,6 @@ ErrHand:
 
     Private Sub frmWave_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo ErrHand
-        Dim tmpstr As String
 
         m_DynArrayAudioFilesCount = 0
         m_ManualPositionOverride = False
@@ -803,8 +799,7 @@ ErrHand:
         m_TranscriberFileName = GetSetting("Transcriber", "Setup", "LastTranscriberFile", "")
 
         m_AudioFileName = GetSetting("Transcriber", "Setup", "LastWavFile", "")
-        tmpstr = GetSetting("Transcriber", "Setup", "LastWavPos", "0")
-        m_LastAudioFilePosition = Val(tmpstr)
+        m_LastAudioFilePosition = Val(GetSetting("Transcriber", "Setup", "LastWavPos", "0"))
 
         ' Settings are stored as strings and converted on assignment. The defaults are written
         ' with CStr so they convert the same way.
@@ -1010,10 +1005,6 @@ ErrHand:
 
     Private Sub frmWave_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub frmWave_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
@@ -1072,7 +1063,7 @@ ErrHand:
 
         'Close down audio file
         m_retVal = mciSendString("close myaudiofile wait", 0, 0, 0)
-        m_errorMCISuccess = mciGetErrorString(m_retVal, m_errorMCIString, 128%)
+        m_errorMCISuccess = mciGetErrorString(m_retVal, m_errorMCIString, 128)
         If Not m_errorMCISuccess Then
             MsgBox("Error closing audio file " & m_AudioFileName & " with error message " & m_errorMCIString)
             Exit Sub
@@ -1121,12 +1112,12 @@ ErrHand:
         ' The closing ">" is searched from the caret to the end of the text, and the opening "<"
         ' backwards from the character at the caret to the start, since a double-click on the mark
         ' may put the caret on its "<".
-        l_MyWavEnd = rtfTranscribe.Find(">", l_xpos, rtfTranscribe.TextLength, RichTextBoxFinds.None Or RichTextBoxFinds.None)
+        l_MyWavEnd = rtfTranscribe.Find(">", l_xpos, rtfTranscribe.TextLength, RichTextBoxFinds.None)
         If l_MyWavEnd < 0 Then
             Exit Sub
         End If
         rtfTranscribe.SelectionStart = l_MyWavEnd
-        l_MyWavStart = rtfTranscribe.Find("<", 0, l_xpos + 1, RichTextBoxFinds.None Or RichTextBoxFinds.Reverse)
+        l_MyWavStart = rtfTranscribe.Find("<", 0, l_xpos + 1, RichTextBoxFinds.Reverse)
         If l_MyWavStart < 0 Then
             Exit Sub
         End If
@@ -1265,7 +1256,6 @@ ErrHand:
     Private Sub rtfTranscribe_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles rtfTranscribe.KeyDown
 
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
 
 
         Dim l_SpeakerName As String
@@ -1319,11 +1309,9 @@ ErrHand:
                     l_SpeakerName = g_SpeakerName5
                 End If
 
-            ' Setting Handled keeps the control from toggling overwrite mode. Clearing KeyCode
-            ' only changes the local copy.
+            ' Setting Handled keeps the control from toggling overwrite mode.
             Case System.Windows.Forms.Keys.Insert
                 If g_DisableINSKey Then
-                    KeyCode = 0
                     eventArgs.Handled = True
                 End If
                 rtfTranscribe.Focus()
@@ -1457,10 +1445,6 @@ L1:
     End Sub
 
     Private Sub rtfTranscribe_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles rtfTranscribe.MouseDown
-        Dim Button As Short = eventArgs.Button \ &H100000
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-        Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
-        Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
 
     End Sub
 
