@@ -38,7 +38,7 @@ Friend Class frmOptions
             If .ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel Then
                 'Restore dialog settings
                 m_NewFontName = frmWave.g_RTFFontName
-                m_NewFontSize = CSng(CStr(frmWave.g_RTFFontSize))
+                m_NewFontSize = frmWave.g_RTFFontSize
                 txtRTFFont.Text = "Font " & m_NewFontName & vbCrLf
                 txtRTFFont.Text = txtRTFFont.Text & "Size " & CStr(m_NewFontSize)
             Else
@@ -115,7 +115,7 @@ Friend Class frmOptions
 		frmWave.g_SpeakerExtraLine = chkBlankLineSpeaker.CheckState
 		frmWave.g_SpeakerTab = chkTabSeparator.CheckState
 		frmWave.g_ShowWavProgress = chkShowReplayLoop.CheckState
-		frmWave.ShowFormWavProgress((frmWave.g_ShowWavProgress))
+		frmWave.ShowFormWavProgress(frmWave.g_ShowWavProgress)
 		frmWave.rtfTranscribe.Focus()
 	End Sub
 	
@@ -141,9 +141,9 @@ Friend Class frmOptions
 	End Sub
 	
 	Private Sub FormattxtSample()
-		txtSample.Text = "End of last speaker" & Chr(13) & Chr(10)
-		If chkBlankLineSpeaker.CheckState = 1 Then
-			txtSample.Text = txtSample.Text & Chr(13) & Chr(10)
+		txtSample.Text = "End of last speaker" & vbCrLf
+		If chkBlankLineSpeaker.CheckState = CheckState.Checked Then
+			txtSample.Text = txtSample.Text & vbCrLf
 		End If
 		Select Case ComboSeparator.SelectedIndex
 			Case 0
@@ -161,8 +161,8 @@ Friend Class frmOptions
 				' takes Case 3. An index of -1 (nothing selected) ends up here.
 				ComboSeparator.SelectedIndex = 3
 		End Select
-		If chkTabSeparator.CheckState = 1 Then
-			txtSample.Text = txtSample.Text & Chr(9)
+		If chkTabSeparator.CheckState = CheckState.Checked Then
+			txtSample.Text = txtSample.Text & vbTab
 		End If
 		txtSample.Text = txtSample.Text & "A new person speaking!"
 	End Sub
@@ -179,21 +179,21 @@ Friend Class frmOptions
 		m_ReplayValue = frmWave.g_ReplayRunIn / 1000
 		optReplayRunIn(m_ReplayValue).Checked = True
 		If frmWave.g_ShowWavProgress Then
-			chkShowReplayLoop.CheckState = 1
+			chkShowReplayLoop.CheckState = CheckState.Checked
 		Else
-			chkShowReplayLoop.CheckState = 0
+			chkShowReplayLoop.CheckState = CheckState.Unchecked
 		End If
 		
 		If frmWave.g_MarkOnCR Then
-			chkMarkOnCR.CheckState = 1
+			chkMarkOnCR.CheckState = CheckState.Checked
 		Else
-			chkMarkOnCR.CheckState = 0
+			chkMarkOnCR.CheckState = CheckState.Unchecked
 		End If
 		
 		If frmWave.g_DisableINSKey Then
-			chkDisableINS.CheckState = 1
+			chkDisableINS.CheckState = CheckState.Checked
 		Else
-			chkDisableINS.CheckState = 0
+			chkDisableINS.CheckState = CheckState.Unchecked
 		End If
 		
         txtRTFFont.Text = "Font " & frmWave.g_RTFFontName & vbCrLf
@@ -220,14 +220,14 @@ Friend Class frmOptions
 				ComboSeparator.SelectedIndex = 3
 		End Select
 		If frmWave.g_SpeakerExtraLine Then
-			chkBlankLineSpeaker.CheckState = 1
+			chkBlankLineSpeaker.CheckState = CheckState.Checked
 		Else
-			chkBlankLineSpeaker.CheckState = 0
+			chkBlankLineSpeaker.CheckState = CheckState.Unchecked
 		End If
 		If frmWave.g_SpeakerTab Then
-			chkTabSeparator.CheckState = 1
+			chkTabSeparator.CheckState = CheckState.Checked
 		Else
-			chkTabSeparator.CheckState = 0
+			chkTabSeparator.CheckState = CheckState.Unchecked
 		End If
 		
 		Dim I As Short
