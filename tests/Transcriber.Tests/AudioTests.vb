@@ -1,5 +1,5 @@
 ''' <summary>
-''' Playback jobs, through the stand-in for winmm.dll. Its clock makes times inexact, so times are
+''' Playback, through the stand-in for winmm.dll. Its clock makes times inexact, so times are
 ''' checked by order and bounds.
 ''' </summary>
 Public Class AudioTests

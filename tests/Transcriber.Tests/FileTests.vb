@@ -1,5 +1,5 @@
 ''' <summary>
-''' The File menu's transcript jobs, leaving the program, and crash recovery.
+''' The File menu's transcript commands, leaving the program, and crash recovery.
 ''' </summary>
 Public Class FileTests
     <Fact>
