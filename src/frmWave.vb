@@ -1355,7 +1355,7 @@ ErrHand:
 
     Private Sub rtfTranscribe_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles rtfTranscribe.KeyPress
 
-        Dim keyascii As Short = CShort(Asc(eventArgs.KeyChar))
+        Dim keyascii As Short = Asc(eventArgs.KeyChar)
 
         On Error GoTo ErrHand
 
